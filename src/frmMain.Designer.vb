@@ -144,6 +144,7 @@ Partial Class frmMain
         '
         'BackgroundWorker1
         '
+        Me.BackgroundWorker1.WorkerSupportsCancellation = True
         '
         'txtfilename
         '
