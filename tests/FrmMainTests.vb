@@ -44,12 +44,18 @@ Public Class FrmMainTests
         Return child
     End Function
 
+    ' The stand-in's file for the address url, its folder made.
+    Private Function Mirrored(ByVal url As String) As String
+        Dim file As String = Path.Combine(folder, "mirror", url)
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        Return file
+    End Function
+
     Private Function Mirror(ByVal url As String, ByVal size As Integer) As Byte()
         Dim data(size - 1) As Byte
         Dim random As New Random(size)
         random.NextBytes(data)
-        Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(folder, "mirror", url)))
-        File.WriteAllBytes(Path.Combine(folder, "mirror", url), data)
+        File.WriteAllBytes(Mirrored(url), data)
         Return data
     End Function
 
@@ -86,6 +92,16 @@ Public Class FrmMainTests
         If Not Until(Function() Windows(title).Length > 0) Then Return False
         Dim box As String = Windows(title)(0).Trim()
         Return Until(Function() Xdo("windowfocus --sync " & box & " key " & key & " sleep 0.5") = "" AndAlso Not Windows(title).Contains(box))
+    End Function
+
+    ' Answers the box that the button's click opens on this thread, from another thread, as a user would.
+    Private Function Answering(ByVal title As String, ByVal key As String, ByVal button As Button) As Boolean
+        Dim answered As Boolean
+        Dim user As New Threading.Thread(Sub() answered = Answer(title, key))
+        user.Start()
+        button.PerformClick()
+        user.Join()
+        Return answered
     End Function
 
     Private Sub Click(ByVal caption As String)
@@ -134,8 +150,7 @@ Public Class FrmMainTests
 
     <Fact>
     Public Sub Cancel_StopsTheDownloadAndDeletesThePartialFile()
-        Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(folder, "mirror", Calvinex)))
-        Using large As FileStream = File.Create(Path.Combine(folder, "mirror", Calvinex))
+        Using large As FileStream = File.Create(Mirrored(Calvinex))
             large.SetLength(1L << 30)
         End Using
         Start("FileDownloader.exe", "")
@@ -145,7 +160,10 @@ Public Class FrmMainTests
         Click("Cancel")
         Assert.True(Until(Function() Windows("Aborted").Length = 2 AndAlso Windows("Cancelled").Length = 1))
         Assert.False(File.Exists(saveTo))
-        Assert.True(Until(Function() Answer("Aborted") AndAlso Asked().Contains(Logged(Norvoza, 404))))
+        Do While Windows("Aborted").Length > 0 ' a Return reaches the box on top, whichever one was picked
+            Assert.True(Answer("Aborted"))
+        Loop
+        Assert.True(Until(Function() Asked().Contains(Logged(Norvoza, 404))))
     End Sub
 
     <Fact>
@@ -159,12 +177,7 @@ Public Class FrmMainTests
                                       New String() {"http://host.example/a.zip", "ZIP File(*.zip)|*.zip", "Return"},
                                       New String() {"http://host.example/a.pdf", "PDF(*.pdf)|*.pdf", "Return"}}
             form.txtfilename.Text = test(0)
-            Dim answered As Boolean
-            Dim user As New Threading.Thread(Sub() answered = Answer("Save As", test(2)))
-            user.Start()
-            form.brws.PerformClick()
-            user.Join()
-            Assert.True(answered)
+            Assert.True(Answering("Save As", test(2), form.brws))
             Assert.Equal(test(1), form.SaveFileDialog1.Filter)
             Dim name As String = test(0).Split("/"c).Last()
             Assert.Equal(name, form.lblName.Text)
@@ -181,12 +194,7 @@ Public Class FrmMainTests
         form.Timer1.Enabled = False
         form.Show()
         form.txtfilename.Text = ""
-        Dim answered As Boolean
-        Dim user As New Threading.Thread(Sub() answered = Answer("Warning"))
-        user.Start()
-        form.btDownload.PerformClick()
-        user.Join()
-        Assert.True(answered)
+        Assert.True(Answering("Warning", "Return", form.btDownload))
         Assert.False(form.BackgroundWorker1.IsBusy)
         form.txtfilename.Text = "http://" & Norvoza
         form.btDownload.PerformClick()
