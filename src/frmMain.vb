@@ -37,8 +37,8 @@ Public Class frmMain
     Public Sub ChangeTexts(ByVal length As Long, ByVal position As Integer, ByVal percent As Integer, ByVal speed As Double)
         lblsize.Text = Math.Round((length / 1024), 2) & " KB"
         lbldownloading.Text = txtfilename.Text
-        lblstat.Text = Math.Round((position / 1024), 2) & " KB of " & Math.Round((length / 1024), 2) & "KB (" & ProgressBar1.Value & " %)"
-        lblpercent.Text = ProgressBar1.Value & " %"
+        lblstat.Text = Math.Round((position / 1024), 2) & " KB of " & Math.Round((length / 1024), 2) & "KB (" & percent & " %)"
+        lblpercent.Text = percent & " %"
         If speed = 0 Then
             lblspd.Text = "calculating..."
         Else
@@ -60,7 +60,7 @@ Public Class frmMain
             btCancel.Enabled = True
             loc.Enabled = False
             brws.Enabled = False
-            BackgroundWorker1.RunWorkerAsync()
+            BackgroundWorker1.RunWorkerAsync(txtfilename.Text)
         Else
             MessageBox.Show("This url is not valid", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
@@ -79,12 +79,12 @@ Public Class frmMain
         Timer1.Enabled = True
     End Sub
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        btDownload.Enabled = False
+        Invoke(New MethodInvoker(Sub() btDownload.Enabled = False))
 
         Dim request As HttpWebRequest
         Dim response As HttpWebResponse
         Try
-            request = CType(HttpWebRequest.Create(txtfilename.Text), HttpWebRequest)
+            request = CType(HttpWebRequest.Create(e.Argument), HttpWebRequest)
             response = CType(request.GetResponse(), HttpWebResponse)
         Catch
             MessageBox.Show("An error occurred while downloading file. Possibe causes:" & ControlChars.CrLf & "1) File doesn't exist" & ControlChars.CrLf & "2) Remote server error", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -107,6 +107,7 @@ Public Class frmMain
         Dim averageindex As Integer
         Dim averagewatch As Stopwatch
         Dim averagedifference As Double
+        Dim averagebytes As Integer
 
         averagewatch = New Stopwatch
         averagedifference = -1
@@ -134,6 +135,7 @@ Public Class frmMain
                 Dim DownloadCompleteSafeNow As New DownloadCompleteSafe(AddressOf DownloadComplete)
                 Invoke(DownloadCompleteSafeNow, True)
                 stream.Close()
+                response.Close()
                 Return
             End Try
             If 0 = bytesRead Then
@@ -142,14 +144,16 @@ Public Class frmMain
 
 
             stream.Write(buffer, 0, bytesRead)
+            averagebytes += bytesRead
 
             ' In the loop, calculate the average byte difference after each cycle
             ' And use 5 cycles to calculate the average byte difference
             averagewatch.Stop()
             averageindex += 1
             If averageindex >= 5 Then
-                averagedifference = 4096 * 5 / (averagewatch.ElapsedMilliseconds / 1000)
+                averagedifference = averagebytes / (averagewatch.ElapsedMilliseconds / 1000)
                 averagewatch.Reset()
+                averagebytes = 0
                 averageindex = 0
             End If
         Loop
