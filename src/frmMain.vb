@@ -98,68 +98,76 @@ Public Class frmMain
 
         Dim ChangeTextsSafeNow As New ChangeTextsSafe(AddressOf ChangeTexts)
         Invoke(ChangeTextsSafeNow, fileSize, 0, 0, 0)
-        Dim stream As Stream
-        stream = New FileStream(whereToSave, FileMode.Create)
+        Dim stream As Stream = Nothing
+        Try
+            stream = New FileStream(whereToSave, FileMode.Create)
 
-        Dim buffer() As Byte
-        Dim bytesRead As Integer
-        Dim position As Integer
-        Dim averageindex As Integer
-        Dim averagewatch As Stopwatch
-        Dim averagedifference As Double
-        Dim averagebytes As Integer
+            Dim buffer() As Byte
+            Dim bytesRead As Integer
+            Dim position As Integer
+            Dim averageindex As Integer
+            Dim averagewatch As Stopwatch
+            Dim averagedifference As Double
+            Dim averagebytes As Integer
 
-        averagewatch = New Stopwatch
-        averagedifference = -1
-        averageindex = 0
+            averagewatch = New Stopwatch
+            averagedifference = -1
+            averageindex = 0
 
-        'main loop
-        Do
-            If BackgroundWorker1.CancellationPending = True Then
-                Exit Do
-            End If
+            'main loop
+            Do
+                If BackgroundWorker1.CancellationPending = True Then
+                    Exit Do
+                End If
 
-            averagewatch.Start()
+                averagewatch.Start()
 
-            buffer = New Byte((4096) - 1) {}
-            bytesRead = response.GetResponseStream().Read(buffer, 0, 4096)
-            position += bytesRead
-            If fileSize = -1 Then
-                ErrorDown = True
-            End If
-            Dim percent As Short
-            Try
-                percent = (position / fileSize * 100)
-                Invoke(ChangeTextsSafeNow, fileSize, position, percent, averagedifference)
-            Catch
-                Dim DownloadCompleteSafeNow As New DownloadCompleteSafe(AddressOf DownloadComplete)
-                Invoke(DownloadCompleteSafeNow, True)
-                stream.Close()
-                response.Close()
-                Return
-            End Try
-            If 0 = bytesRead Then
-                Exit Do
-            End If
+                buffer = New Byte((4096) - 1) {}
+                bytesRead = response.GetResponseStream().Read(buffer, 0, 4096)
+                position += bytesRead
+                If fileSize = -1 Then
+                    ErrorDown = True
+                End If
+                Dim percent As Short
+                Try
+                    If fileSize > 0 Then percent = (position / fileSize * 100)
+                    Invoke(ChangeTextsSafeNow, fileSize, position, percent, averagedifference)
+                Catch
+                    Dim DownloadCompleteSafeNow As New DownloadCompleteSafe(AddressOf DownloadComplete)
+                    Invoke(DownloadCompleteSafeNow, True)
+                    stream.Close()
+                    response.Close()
+                    Return
+                End Try
+                If 0 = bytesRead Then
+                    Exit Do
+                End If
 
 
-            stream.Write(buffer, 0, bytesRead)
-            averagebytes += bytesRead
+                stream.Write(buffer, 0, bytesRead)
+                averagebytes += bytesRead
 
-            ' In the loop, calculate the average byte difference after each cycle
-            ' And use 5 cycles to calculate the average byte difference
-            averagewatch.Stop()
-            averageindex += 1
-            If averageindex >= 5 Then
-                averagedifference = averagebytes / (averagewatch.ElapsedMilliseconds / 1000)
-                averagewatch.Reset()
-                averagebytes = 0
-                averageindex = 0
-            End If
-        Loop
+                ' In the loop, calculate the average byte difference after each cycle
+                ' And use 5 cycles to calculate the average byte difference
+                averagewatch.Stop()
+                averageindex += 1
+                If averageindex >= 5 Then
+                    averagedifference = averagebytes / (averagewatch.ElapsedMilliseconds / 1000)
+                    averagewatch.Reset()
+                    averagebytes = 0
+                    averageindex = 0
+                End If
+            Loop
 
-        response.GetResponseStream().Close()
-        stream.Close()
+            response.GetResponseStream().Close()
+            stream.Close()
+        Catch
+            If stream IsNot Nothing Then stream.Close()
+            response.Close()
+            Dim DownloadCompleteSafeNow As New DownloadCompleteSafe(AddressOf DownloadComplete)
+            Invoke(DownloadCompleteSafeNow, True)
+            Return
+        End Try
 
         If BackgroundWorker1.CancellationPending = True Then
             System.IO.File.Delete(whereToSave)

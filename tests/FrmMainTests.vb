@@ -201,6 +201,35 @@ Public Class FrmMainTests
         Assert.True(Until(Function() form.lblstat.Text = "Successfully downloaded"))
         Assert.Equal(data, File.ReadAllBytes(saveTo))
         Assert.Equal({Logged(Norvoza, 200)}, Asked())
+        ' A server that tells no length, then a Save To that can't be made: the one is saved, the other ends as cancelled.
+        Dim answered As Boolean
+        Dim user As New Threading.Thread(Sub() answered = Answer("Aborted"))
+        user.Start()
+        Dim done As Func(Of Boolean) = Function() form.btDownload.Enabled AndAlso Not form.BackgroundWorker1.IsBusy
+        Assert.True(Until(done))
+        Dim server As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        server.Start()
+        WebRequest.DefaultWebProxy = New WebProxy("http://" & server.LocalEndpoint.ToString())
+        Dim accepted As Task(Of Sockets.TcpClient) = server.AcceptTcpClientAsync()
+        form.btDownload.PerformClick()
+        Assert.True(Until(Function() accepted.IsCompleted))
+        Using connection As Sockets.TcpClient = accepted.Result
+            Dim reader As New StreamReader(connection.GetStream())
+            Do Until reader.ReadLine() = ""
+            Loop
+            Dim head As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+            connection.GetStream().Write(head.Concat(data).ToArray(), 0, head.Length + data.Length)
+        End Using
+        Assert.True(Until(done))
+        Assert.Equal("Successfully downloaded", form.lblstat.Text)
+        Assert.Equal(data, File.ReadAllBytes(saveTo))
+        WebRequest.DefaultWebProxy = New WebProxy(proxy)
+        form.loc.Text = Path.Combine(folder, "missing", "Visor-CFDI-XML.exe")
+        form.btDownload.PerformClick()
+        Assert.True(Until(done))
+        form.Timer1.Enabled = False
+        user.Join()
+        Assert.True(answered)
         form.Dispose()
     End Sub
 
