@@ -205,14 +205,14 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim myD4 As Double
-        myD4 = 1.1
+        Dim fadeOpacity As Double
+        fadeOpacity = 1.1
         Do
-            Me.Opacity = myD4
+            Me.Opacity = fadeOpacity
             Refresh()
             Threading.Thread.Sleep(50)
-            myD4 = myD4 - 0.1
-        Loop While myD4 >= 0
+            fadeOpacity = fadeOpacity - 0.1
+        Loop While fadeOpacity >= 0
     End Sub
     Private Sub setAlternat()
         Select Case NumAlternat
@@ -236,14 +236,14 @@ Public Class frmMain
         Catch
             MsgBox("Error al iniciar, por favor contactenos en http://norvoza.example por CHAT o por correo.")
         End Try
-        Dim myD4 As Double
-        myD4 = 0
+        Dim fadeOpacity As Double
+        fadeOpacity = 0
         Do
-            Me.Opacity = myD4
+            Me.Opacity = fadeOpacity
             Refresh()
             Threading.Thread.Sleep(50)
-            myD4 = myD4 + 0.1
-        Loop While myD4 <= 1.1
+            fadeOpacity = fadeOpacity + 0.1
+        Loop While fadeOpacity <= 1.1
     End Sub
 
     Private Sub btexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btexit.Click
