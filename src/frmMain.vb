@@ -122,7 +122,7 @@ Public Class frmMain
 
                 averagewatch.Start()
 
-                buffer = New Byte((4096) - 1) {}
+                buffer = New Byte(4095) {}
                 bytesRead = response.GetResponseStream().Read(buffer, 0, 4096)
                 position += bytesRead
                 If fileSize = -1 Then
