@@ -129,16 +129,8 @@ Public Class frmMain
                     ErrorDown = True
                 End If
                 Dim percent As Short
-                Try
-                    If fileSize > 0 Then percent = (position / fileSize * 100)
-                    Invoke(ChangeTextsSafeNow, fileSize, position, percent, averagedifference)
-                Catch
-                    Dim DownloadCompleteSafeNow As New DownloadCompleteSafe(AddressOf DownloadComplete)
-                    Invoke(DownloadCompleteSafeNow, True)
-                    stream.Close()
-                    response.Close()
-                    Return
-                End Try
+                If fileSize > 0 Then percent = (position / fileSize * 100)
+                Invoke(ChangeTextsSafeNow, fileSize, position, percent, averagedifference)
                 If 0 = bytesRead Then
                     Exit Do
                 End If
